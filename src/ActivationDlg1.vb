@@ -40,3 +40,9 @@ Public Class ActivationDlg1
     End Property
 
 End Class
+
+Public Enum Opt
+    HaveKeyAndNeedActivation
+    NeedPurchase
+    HaveActivationAndNeedResave
+End Enum

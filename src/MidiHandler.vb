@@ -6,7 +6,7 @@ Module MidiHandler
     ' output.
     With DocWindow.Inst
       If Not .Engaged Then
-        .OutputDeviceName = DocWindow.insts.Item(0)
+        .OutputDeviceName = DocWindow.insts(0)
         .OutputChannel = 0
         .Open()
         .PatchNumber = 0
