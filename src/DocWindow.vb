@@ -143,10 +143,12 @@ Public Class DocWindow
             'Then, we check for a bar in the score
             If Not FileHandler.ScoreProperties("timesig") = "00" Then        'If it's 00, don't bother.
                 ' A bar closes once the running beat total reaches the first digit of the
-                ' signature, e.g. 4 for "44".
+                ' signature, e.g. 4 for "44", with 6/8 counted as 3 beats as in Canv_Paint.
                 MusicHandler.UnbarredBeats += NoteEntry.NoteToBeat(NoteAdderLength)
                 Dim ind As Integer = MusicHandler.Notes.Count - 1
-                If MusicHandler.UnbarredBeats >= CDbl(FileHandler.ScoreProperties("timesig").Substring(0, 1)) Then
+                Dim TsBeatsPerBar As Integer = FileHandler.ScoreProperties("timesig").Substring(0, 1)
+                If TsBeatsPerBar = 6 Then TsBeatsPerBar = 3
+                If MusicHandler.UnbarredBeats >= TsBeatsPerBar Then
                     ' Bar lines sit 15px right of the note's x and run 12 * 15 = 180px down.
                     Dim linePos As New Point(60 + ind * 20 Mod (33 * 20), (Int(ind / 33) * 200 + 12) Mod 800) 'A little to the left.
                     ' Lines drawn through CreateGraphics are gone after the next repaint.

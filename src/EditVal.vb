@@ -40,9 +40,8 @@ Public Class EditVal
         'output chosen value
         Adding = False
 
-        ' Marker Y (4 to 48) becomes a step number; the offset cycles 0, 200, 400, 600 per 33
-        ' notes. Under 33 notes, Y=48 gives 1, Y=4 gives 12.
-        _val = Math.Abs((Adder.Location.Y - (Int(MusicHandler.Notes.Count / 33) * 200 Mod 800) + 48) / 4 - 25)
+        ' Marker Y (4 to 48) in this panel becomes a step number: Y=48 gives 1, Y=4 gives 12.
+        _val = Math.Abs((Adder.Location.Y + 48) / 4 - 25)
 
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
 

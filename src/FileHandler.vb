@@ -123,8 +123,8 @@ Module FileHandler
 		SText = SText & vbCrLf & "******" & vbCrLf & "♪ = " & ScoreProperties("speed")
 		For Each Nt In MusicHandler.Notes
 			SText = SText & vbCrLf & "Note code " & Nt.Value & " for duration " & NoteEntry.NoteToBeat(Nt.Length) & " beats. Guitar string " & _
-	   MusicHandler.GetGuitarTabDetail(Nt.Value, NoteEntry.NoteAlterations.Natural)(0) & " fret " & MusicHandler.GetGuitarTabDetail(Nt.Value, NoteEntry.NoteAlterations.Natural)(1) & ". Harmonica " _
-			& GetHarmonicaHole(Nt.Value, NoteEntry.NoteAlterations.Natural)
+	   MusicHandler.GetGuitarTabDetail(Nt.Value, Nt.Alteration)(0) & " fret " & MusicHandler.GetGuitarTabDetail(Nt.Value, Nt.Alteration)(1) & ". Harmonica " _
+			& GetHarmonicaHole(Nt.Value, Nt.Alteration)
 		Next
 		Return SText
 	End Function
@@ -133,8 +133,8 @@ Module FileHandler
 		Dim Ghosts(5) As String
 		For Each Nt In MusicHandler.Notes
 			For I = 0 To 5
-				If I = 5 - (MusicHandler.GetGuitarTabDetail(Nt.Value, NoteEntry.NoteAlterations.Natural)(0) - 1) Then
-					Ghosts(I) = Ghosts(I) & "-" & MusicHandler.GetGuitarTabDetail(Nt.Value, NoteEntry.NoteAlterations.Natural)(1) & "-"
+				If I = 5 - (MusicHandler.GetGuitarTabDetail(Nt.Value, Nt.Alteration)(0) - 1) Then
+					Ghosts(I) = Ghosts(I) & "-" & MusicHandler.GetGuitarTabDetail(Nt.Value, Nt.Alteration)(1) & "-"
 				Else
 					Ghosts(I) = Ghosts(I) & "---"
 				End If
@@ -154,7 +154,7 @@ Module FileHandler
 		Stext = Stext & vbCrLf & "created " & ScoreProperties("created")
 		Stext = Stext & vbCrLf & "******" & vbCrLf & "♪ = " & ScoreProperties("speed") & vbCrLf
 		For Each Nt In MusicHandler.Notes
-			Stext = Stext & "  " & GetHarmonicaHole(Nt.Value, NoteEntry.NoteAlterations.Natural)
+			Stext = Stext & "  " & GetHarmonicaHole(Nt.Value, Nt.Alteration)
 		Next
 		Return Stext
 	End Function
@@ -171,26 +171,29 @@ Module FileHandler
 
 		If txt.Split(vbCr).Count > 2 And txt.Contains("******") = False Then
 			For Each Lnn In txt.Split(vbCr)
-				If Not IsNothing(MusicHandler.ParseHarmonicaValue(Lnn)) Then
+				If Not IsNothing(MusicHandler.ParseHarmonicaValue(Lnn).Value) Then
 					Notes.Add(MusicHandler.ParseHarmonicaValue(Lnn))
 				End If
 			Next
-		ElseIf txt.Split(" ").Count > 2 Then
+		ElseIf txt.Split(" ").Count > 2 And txt.Contains("******") = False Then
 			For Each Nt In txt.Split(" ")
-				If IsNothing(MusicHandler.ParseHarmonicaValue(Nt)) = False Then
+				If IsNothing(MusicHandler.ParseHarmonicaValue(Nt).Value) = False Then
 					Notes.Add(MusicHandler.ParseHarmonicaValue(Nt))
 				End If
 			Next
 		ElseIf txt.Split(vbCr).Count = 6 Then
 			Dim Lnn As String = txt.Split(vbCr)(5)
 			For Each Nt In Lnn.Split(" ")
-				If IsNothing(MusicHandler.ParseHarmonicaValue(Nt)) = False Then
+				If IsNothing(MusicHandler.ParseHarmonicaValue(Nt).Value) = False Then
 					Notes.Add(MusicHandler.ParseHarmonicaValue(Nt))
 				End If
 			Next
 		End If
 		DocWindow.MakeBlankScore()
 		MusicHandler.Notes.AddRange(Notes.ToArray)
+		For I = 0 To MusicHandler.Notes.Count - 1
+			DrawHandler.AddNoteGraphic(I)
+		Next
 		DrawHandler.DrawPageOfScore(1)
 
 

@@ -213,9 +213,10 @@ Module MusicHandler
     Dim bend As Boolean = False
     Dim noteV As Integer = 0
     Dim noteA As NoteEntry.NoteAlterations = NoteEntry.NoteAlterations.Natural
-    ' And binds tighter than Or, so any text IsNumeric accepts takes this branch at any length.
-    ' The lettered forms must be 2 or 3 characters long.
-    If (tVal.Contains("b") Or tVal.Contains("+")) And (tVal.Length = 2 Or tVal.Length = 3) Or IsNumeric(tVal) Then
+    ' And binds tighter than Or, so a plain hole number, with or without a ' bend, takes this
+    ' branch at any length unless it starts with -, which marks a draw. The lettered forms must be
+    ' 2 or 3 characters long.
+    If (tVal.Contains("b") Or tVal.Contains("+")) And (tVal.Length = 2 Or tVal.Length = 3) Or IsNumeric(tVal.TrimEnd("'")) And Not tVal.StartsWith("-") Then
       ' All digits are joined, so "b10" gives 10. That matches no case below and leaves noteV at
       ' 0.
       For Each chr As String In tVal
@@ -242,7 +243,7 @@ Module MusicHandler
 
 
     ' "d4" gives 2 and "-4'" gives 2 flat. The ' is read as a flat only for holes 4 and 6 here and
-    ' hole 8 below.
+    ' holes 8 and 9 below.
     If blow Then
       If valNumb = 4 Then
         noteV = 2
@@ -273,6 +274,7 @@ Module MusicHandler
         If bend Then noteA = NoteEntry.NoteAlterations.Flat
       ElseIf valNumb = 9 Then
         noteV = 12
+        If bend Then noteA = NoteEntry.NoteAlterations.Flat
       End If
     End If
 
