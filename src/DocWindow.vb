@@ -384,7 +384,7 @@ Public Class DocWindow
         o.Filter = "Bitmap (.bmp)|*.bmp"
         If o.ShowDialog = Windows.Forms.DialogResult.OK Then
             Try
-                FileHandler.ExportToImage.Save(o.FileName)
+                FileHandler.ExportToImage.Save(o.FileName, Imaging.ImageFormat.Bmp)
             Catch ex As Exception
                 MsgBox("Error while saving image: " & ex.Message)
             End Try

@@ -26,8 +26,9 @@ Public Class PrintScore
     Private Sub printerC_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles printerC.SelectedIndexChanged
         Dim TmpPrinter As New System.Drawing.Printing.PrinterSettings
         TmpPrinter.PrinterName = printerC.Text
-        ' Lowering Maximum also clamps a copies value already above it.
-        copiesN.Maximum = TmpPrinter.MaximumCopies
+        ' Lowering Maximum also clamps a copies value already above it. A printer that reports no
+        ' limit (0, as CUPS does under Mono) still allows one copy.
+        copiesN.Maximum = Math.Max(TmpPrinter.MaximumCopies, 1)
 
         If TmpPrinter.IsValid = True Then
             statusL.Text = "Printer is valid"

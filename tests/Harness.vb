@@ -79,6 +79,20 @@ Module Harness
     End Sub
 
     ''' <summary>
+    ''' The canvas height at which a click adds a note of the given value in the first row.
+    ''' </summary>
+    Public Function HeightOf(value As Integer) As Integer
+        Return 4 * (13 - value) + 12
+    End Function
+
+    Public Sub AddNotes(doc As DocWindow, ParamArray values() As Integer)
+        If Not doc.AddingNotes Then Click(doc.addNoteB)
+        For Each v In values
+            ClickCanvas(doc, HeightOf(v))
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Queues an answer for the next modal dialog, given from a timer while the dialog's own
     ''' loop runs.
     ''' </summary>

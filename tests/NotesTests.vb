@@ -1,18 +1,4 @@
 Public Class NotesTests
-    ''' <summary>
-    ''' The canvas height at which a click adds a note of the given value in the first row.
-    ''' </summary>
-    Private Shared Function HeightOf(value As Integer) As Integer
-        Return 4 * (13 - value) + 12
-    End Function
-
-    Private Shared Sub AddNotes(doc As DocWindow, ParamArray values() As Integer)
-        If Not doc.AddingNotes Then Click(doc.addNoteB)
-        For Each v In values
-            ClickCanvas(doc, HeightOf(v))
-        Next
-    End Sub
-
     <Fact>
     Public Sub InsertModeAddsNotesAtThePointersHeightAndClosesBars()
         OnUI(Sub(doc)

@@ -4,7 +4,7 @@
 ''' It writes the URL of each request it gets to standard output and answers every activation
 ''' request with the server's refusal, whatever the key: it never activates anything.
 ''' </summary>
-Module LicenceServer
+Public Module LicenceServer
     Public Const Refusal As String = "KEY IS NOT VALID"
 
     ''' <summary>
