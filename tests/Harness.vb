@@ -79,16 +79,13 @@ Module Harness
     End Sub
 
     ''' <summary>
-    ''' The canvas height at which a click adds a note of the given value in the first row.
+    ''' Adds notes of the given values by clicking in insert mode at each value's height, 4px a
+    ''' step below the top of the row the next note goes in.
     ''' </summary>
-    Public Function HeightOf(value As Integer) As Integer
-        Return 4 * (13 - value) + 12
-    End Function
-
     Public Sub AddNotes(doc As DocWindow, ParamArray values() As Integer)
         If Not doc.AddingNotes Then Click(doc.addNoteB)
         For Each v In values
-            ClickCanvas(doc, HeightOf(v))
+            ClickCanvas(doc, (Int(MusicHandler.Notes.Count / 33) * 200) Mod 800 + 4 * (13 - v) + 12)
         Next
     End Sub
 

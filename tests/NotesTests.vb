@@ -92,6 +92,7 @@ Public Class NotesTests
     Public Sub EditValGivesTheSameValuesPastTheFirstRow()
         OnUI(Sub(doc)
                  AddNotes(doc, Enumerable.Repeat(5, 40).ToArray())
+                 Assert.Equal("5 Crotchet Natural", Described()(35))
                  PickValue(16)
                  DrawHandler.NoteGraphics(35).ChangeValueToolStripMenuItem.PerformClick()
                  Assert.Equal("12 Crotchet Natural", Described()(35))
