@@ -31,8 +31,6 @@ Public Class Instrument
     Public OutputDeviceName As String = ""
     Public OutputChannel As Integer = 0
     Private _engaged As Boolean = False
-    Private _patchNumber As Integer = 0
-    Private _volume As Integer = 127
 
     Public Shared Function OutDeviceNames() As String()
         Return New String() {"Stand-in MIDI Out"}
@@ -52,22 +50,14 @@ Public Class Instrument
         _engaged = False
     End Sub
 
-    Public Property PatchNumber As Integer
-        Get
-            Return _patchNumber
-        End Get
+    Public WriteOnly Property PatchNumber As Integer
         Set(value As Integer)
-            _patchNumber = value
             Send(&HC0, value)
         End Set
     End Property
 
-    Public Property Volume As Integer
-        Get
-            Return _volume
-        End Get
+    Public WriteOnly Property Volume As Integer
         Set(value As Integer)
-            _volume = value
             Send(&HB0, 7, value)
         End Set
     End Property
