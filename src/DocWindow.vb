@@ -180,7 +180,8 @@ Public Class DocWindow
                 beatVals += NoteEntry.NoteToBeat(ni.Length)
                 If beatVals >= TsBeatsPerBar Then
                     Dim linePos As New Point(60 + i * 20 Mod (33 * 20), (Int(i / 33) * 200 + 12) Mod 800) 'A little to the left.
-                    e.Graphics.DrawLine(Pens.Black, linePos, linePos + New Point(0, 12 * 15))
+                    ' The count runs through the whole score, but only this page's bars are drawn.
+                    If Int(i / 132) + 1 = CurrentPage Then e.Graphics.DrawLine(Pens.Black, linePos, linePos + New Point(0, 12 * 15))
                     beatVals = 0
                 End If
             Next
@@ -269,8 +270,12 @@ Public Class DocWindow
         o.DefaultExt = "ets"
         o.Filter = "Tab Editor Score|*.ets"
         If o.ShowDialog = Windows.Forms.DialogResult.OK Then
-            FileHandler.OpenScoreOrReturnError(o.FileName)
-            LastSaveLocation = o.FileName
+            Dim result As String = FileHandler.OpenScoreOrReturnError(o.FileName)
+            If result.StartsWith("No errors") Then
+                LastSaveLocation = o.FileName
+            Else
+                MsgBox(result, MsgBoxStyle.Exclamation, "Open")
+            End If
         End If
     End Sub
 

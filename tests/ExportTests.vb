@@ -47,4 +47,30 @@ Public Class ExportTests
                  End Using
              End Sub)
     End Sub
+
+    ''' <summary>
+    ''' In 4/4, 132 crotchets fill page 1 with a bar every 4 notes (x = 120, 200, ...) and 8 half
+    ''' notes on page 2 have a bar every 2 (x = 80, 120, 160, 200), all on the first row.
+    ''' </summary>
+    <Fact>
+    Public Sub EachPageShowsTheBarLinesOfItsOwnNotes()
+        OnUI(Sub(doc)
+                 AddNotes(doc, Enumerable.Repeat(7, 132).ToArray())
+                 doc.LhalfB.Checked = True
+                 AddNotes(doc, Enumerable.Repeat(7, 8).ToArray())
+                 Dim pages As New List(Of Bitmap)
+                 For Each pageButton In {doc.pageBackB, doc.pageNextB}
+                     Dim path As String = TempFile(".bmp")
+                     ChooseFile(path)
+                     doc.CurrentPageToImageToolStripMenuItem.PerformClick()
+                     pages.Add(New Bitmap(path))
+                     Click(pageButton)
+                 Next
+                 Dim barAt = Function(page As Bitmap, x As Integer, top As Integer) Enumerable.Range(top, 180).Count(Function(y) page.GetPixel(x, y).ToArgb() = Color.Black.ToArgb()) > 150
+                 Assert.True(barAt(pages(0), 80, 12))
+                 Assert.False(barAt(pages(0), 120, 212))
+                 Assert.True(barAt(pages(1), 120, 12))
+                 Assert.False(barAt(pages(1), 80, 12))
+             End Sub)
+    End Sub
 End Class

@@ -38,19 +38,29 @@ Public Class FileTests
     End Sub
 
     <Theory>
-    <InlineData("Just a letter")>
-    <InlineData("ESYTAB 1.0" & vbCr & "title=No notes section")>
-    Public Sub OpeningAFileThatIsNotAScoreLeavesTheScoreAsItWas(content As String)
+    <InlineData("Just a letter", "Bad file header: possible corrupt file")>
+    <InlineData("ESYTAB 1.0" & vbCr & "title=No notes section", "Missing note data: possible corrupt file")>
+    Public Sub OpeningAFileThatIsNotAScoreSaysWhyAndLeavesTheScoreAndItsFileAsTheyWere(content As String, message As String)
         OnUI(Sub(doc)
                  doc.StitleT.Text = "Kept"
                  AddNotes(doc, 7)
+                 Dim scorePath As String = TempFile(".ets")
+                 ChooseFile(scorePath)
+                 Click(doc.FsaveasB)
                  Dim path As String = TempFile(".ets")
                  IO.File.WriteAllText(path, content)
                  Reply(DialogResult.Yes)
                  ChooseFile(path)
+                 Reply(DialogResult.OK)
                  Click(doc.FopenB)
+                 Assert.Equal(message, LastMessage)
                  Assert.Equal({"7 Crotchet Natural"}, Described())
                  Assert.Equal("Kept", FileHandler.ScoreProperties("title"))
+
+                 doc.SauthorT.Text = "Later"
+                 Click(doc.FsaveB)
+                 Assert.Equal(content, IO.File.ReadAllText(path))
+                 Assert.Contains("author=Later", IO.File.ReadAllText(scorePath))
              End Sub)
     End Sub
 End Class
