@@ -3,7 +3,6 @@ Public Class SettingsTests
     ''' Runs inside the program's own domain once its message loop has started: the window is put at
     ''' a place, when there is one to put it at, and activation is cancelled, which closes it.
     ''' </summary>
-    <Serializable>
     Private Class User
         Private Shared Place As Rectangle
 
