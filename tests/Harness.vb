@@ -129,6 +129,11 @@ Module Harness
                                                         Next
                                                     End Sub
                    walk(f)
+                   ' Mono refuses any name while the folder its dialog shows is gone, as a remembered one can be;
+                   ' the dialog then shows the folder it starts in on a new machine, which holds no images to
+                   ' make thumbnails of (closing the dialog while it does can hang).
+                   Dim view As Object = all.First(Function(c) c.GetType().Name = "MWFFileView")
+                   If Not IO.Directory.Exists(view.CurrentRealFolder) Then view.ChangeDirectory(Nothing, Environment.CurrentDirectory)
                    all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
                    all.OfType(Of Button).First(Function(b) b.Text.Contains("Open") Or b.Text.Contains("Save")).PerformClick()
                End Sub)
