@@ -6,6 +6,7 @@ Module Harness
     Private ReadOnly Pump As Form = StartPump()
     Private ReadOnly Answers As New Queue(Of Action(Of Form))
     Private Answered As Form
+    Private ReadOnly Made As New List(Of String)
     Public LastMessage As String = ""
 
     Private Function StartPump() As Form
@@ -49,6 +50,9 @@ Module Harness
                                               action(doc)
                                           Catch ex As Exception
                                               failure = ex
+                                          Finally
+                                              Made.ForEach(AddressOf IO.File.Delete)
+                                              Made.Clear()
                                           End Try
                                       End Sub))
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
@@ -120,6 +124,10 @@ Module Harness
     ''' Answers the next open or save dialog with the given path.
     ''' </summary>
     Public Sub ChooseFile(path As String)
+        ' Mono's dialog opens on the folder it remembers, which can be gone or hold images that it makes
+        ' thumbnails of (closing it while it does can hang); it opens instead on the folder it starts in on
+        ' a new machine, which holds none.
+        GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig").GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", Environment.CurrentDirectory})
         Answer(Sub(f)
                    Dim all As New List(Of Control)
                    Dim walk As Action(Of Control) = Sub(c)
@@ -129,18 +137,17 @@ Module Harness
                                                         Next
                                                     End Sub
                    walk(f)
-                   ' Mono refuses any name while the folder its dialog shows is gone, as a remembered one can be;
-                   ' the dialog then shows the folder it starts in on a new machine, which holds no images to
-                   ' make thumbnails of (closing the dialog while it does can hang).
-                   Dim view As Object = all.First(Function(c) c.GetType().Name = "MWFFileView")
-                   If Not IO.Directory.Exists(view.CurrentRealFolder) Then view.ChangeDirectory(Nothing, Environment.CurrentDirectory)
                    all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
                    all.OfType(Of Button).First(Function(b) b.Text.Contains("Open") Or b.Text.Contains("Save")).PerformClick()
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A new path in the temp folder, whose file is deleted when the test's OnUI ends.
+    ''' </summary>
     Public Function TempFile(extension As String) As String
-        Return IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & extension)
+        Made.Add(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & extension))
+        Return Made.Last()
     End Function
 
     ''' <summary>

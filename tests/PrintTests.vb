@@ -19,6 +19,7 @@ Public Class PrintTests
     ''' </summary>
     Private Shared Function Print(notes As Integer, choose As Action(Of PrintScore)) As String
         Dim before As String() = If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder, "*.pdf"), {})
+        Dim temp As String() = IO.Directory.GetFiles(IO.Path.GetTempPath())
         OnUI(Sub(doc)
                  doc.StitleT.Text = "Minuet"
                  AddNotes(doc, Enumerable.Repeat(5, notes).ToArray())
@@ -30,6 +31,10 @@ Public Class PrintTests
                  Assert.True(dialog.printB.Enabled)
                  dialog.Close()
              End Sub)
+        ' Mono leaves in the temp folder the link to the printer's PPD that CUPS makes for it.
+        For Each link In IO.Directory.GetFiles(IO.Path.GetTempPath()).Except(temp).Where(Function(f) IO.File.ReadLines(f).FirstOrDefault() Like "[*]PPD-Adobe*")
+            IO.File.Delete(link)
+        Next
         For attempt = 1 To 300
             Dim made As String = If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder, "*.pdf").Except(before).OrderBy(Function(f) IO.File.GetLastWriteTime(f)).LastOrDefault(), Nothing)
             If made IsNot Nothing AndAlso Run("lpstat", "-o PDF").Trim() = "" Then Return made
