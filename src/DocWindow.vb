@@ -153,7 +153,9 @@ Public Class DocWindow
                     Dim linePos As New Point(60 + ind * 20 Mod (33 * 20), (Int(ind / 33) * 200 + 12) Mod 800) 'A little to the left.
                     ' Lines drawn through CreateGraphics are gone after the next repaint.
                     ' Canv_Paint redraws every bar line from the note list.
-                    Me.Canv.CreateGraphics.DrawLine(Pens.Black, linePos, linePos + New Point(0, 12 * 15))
+                    Using g As Graphics = Me.Canv.CreateGraphics
+                        g.DrawLine(Pens.Black, linePos, linePos + New Point(0, 12 * 15))
+                    End Using
                     MusicHandler.UnbarredBeats = 0
                 End If
             End If
@@ -487,7 +489,8 @@ Public Class DocWindow
             End If
             TimeSig.BackgroundImage = DrawHandler.GetImageForTimeSig(FileHandler.ScoreProperties("timesig"))
             'We now go through all the score markers and delete them all.
-            For Each cnt As Control In Me.Canv.Controls
+            ' The loop runs over a copy, so removing a marker does not skip the control after it.
+            For Each cnt As Control In Me.Canv.Controls.Cast(Of Control).ToArray()
                 ' Controls on Canv that are 1px wide are treated as score markers.
                 If cnt.Width = 1 Then
                     Me.Canv.Controls.Remove(cnt)

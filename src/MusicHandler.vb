@@ -240,6 +240,8 @@ Module MusicHandler
       ' Nothing for a Structure is a default NoteEntry whose Value is Nothing.
       Return Nothing
     End If
+    ' A lettered form with no hole number, such as the word "bed", is no note either.
+    If valNumb = "" Then Return Nothing
 
 
     ' "d4" gives 2 and "-4'" gives 2 flat. The ' is read as a flat only for holes 4 and 6 here and

@@ -400,9 +400,10 @@ Public Class NoteGraphic
             rect = Parent.DisplayRectangle
 
             Dim invalidrect As Rectangle
-            ' The invalidated strip is always 15 by 180 pixels, regardless of Size.
+            ' The note's own strip is 15 by 180 pixels, regardless of Size. The whole line spans the
+            ' canvas, for 200 pixels from the top of its highest note, 18 above the row top.
             If WholeLine Then
-                invalidrect = New Rectangle(Location.X, Fix(Location.Y / 200), 15, 180)
+                invalidrect = New Rectangle(0, (Int(NoteIndex / 33) * 200) Mod 800 - 18, Parent.Width, 200)
             Else
                 invalidrect = New Rectangle(Location, New Size(15, 180))
             End If
@@ -435,6 +436,9 @@ Public Class NoteGraphic
         ' Deleting from the menu asks for confirmation first.
         If MsgBox("Are you sure you want to delete this note?", MsgBoxStyle.YesNo, "Delete Note") = MsgBoxResult.Yes Then
             DrawHandler.DeleteNote(NoteIndex)
+            ' As in delete mode, the page is redrawn, so notes moved up from the next page stay off
+            ' this one.
+            DrawPageOfScore(DocWindow.CurrentPage)
         End If
     End Sub
 
@@ -446,6 +450,7 @@ Public Class NoteGraphic
             ' from DocWindow.NoteAdderLength, not from the dialog.
             DrawHandler.InsertNote(NoteIndex, EditVal.SelectedVal, EditVal.SelectedAlt, DocWindow.NoteAdderLength)
             InvalidateParent(True)
+            DrawPageOfScore(DocWindow.CurrentPage)
         End If
 
     End Sub
@@ -457,6 +462,7 @@ Public Class NoteGraphic
             ' Inserting at the next index puts the new note behind this one.
             DrawHandler.InsertNote(NoteIndex + 1, EditVal.SelectedVal, EditVal.SelectedAlt, DocWindow.NoteAdderLength)
             InvalidateParent(True)
+            DrawPageOfScore(DocWindow.CurrentPage)
         End If
     End Sub
 

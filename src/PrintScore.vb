@@ -39,7 +39,7 @@ Public Class PrintScore
     End Sub
 
     Private Sub printB_Click(sender As System.Object, e As System.EventArgs) Handles printB.Click
-        ' Stays disabled until PrintPage handles the last page.
+        ' Stays disabled until printing ends, whether or not PrintPage reaches the last page.
         printB.Enabled = False
 
         Dim PrintDoc As New System.Drawing.Printing.PrintDocument
@@ -68,7 +68,11 @@ Public Class PrintScore
         AddHandler PrintDoc.PrintPage, AddressOf PrintPage
         ' Must be set before Print, since the first PrintPage call reads it.
         FirstPage = True
-        PrintDoc.Print()
+        Try
+            PrintDoc.Print()
+        Finally
+            printB.Enabled = True
+        End Try
     End Sub
 
     Public Sub PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)

@@ -68,7 +68,7 @@ Public Class StandardNote
 
     Private Sub ChangeLengthToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeLengthToolStripMenuItem.Click
         If EditLength.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Notes(NoteIndex) = New NoteEntry(NoteValue, EditLength.SelectedLength, NoteEntry.NoteAlterations.Natural)
+            Notes(NoteIndex) = New NoteEntry(NoteValue, EditLength.SelectedLength, NoteAlteration)
             ' Only this control's picture changes; the page is not redrawn.
             Me.BackgroundImage = GetNoteImage(EditLength.SelectedLength)
         End If

@@ -5,7 +5,7 @@ Public Class ImportTests
     End Sub
 
     <Theory>
-    <InlineData("4" & vbCrLf & "-4" & vbCrLf & vbCrLf & "hello" & vbCrLf & "5" & vbCrLf, "4 -4 5")>
+    <InlineData("4" & vbCrLf & "-4" & vbCrLf & vbCrLf & "hello" & vbCrLf & "bed" & vbCrLf & "5" & vbCrLf, "4 -4 5")>
     <InlineData("4 -4 5 -5 6 -6 -7 7 -4' 8'" & vbCrLf, "4 -4 5 -5 6 -6 -7 7 -4' 8'")>
     Public Sub ImportGivesExactlyTheHolesTheFileHolds(content As String, holes As String)
         OnUI(Sub(doc)

@@ -102,7 +102,7 @@ Public Class NotesTests
     <Fact>
     Public Sub PagesFollowTheNotesAndTheirButtons()
         OnUI(Sub(doc)
-                 AddNotes(doc, Enumerable.Repeat(5, 133).ToArray())
+                 AddNotes(doc, Enumerable.Repeat(5, 140).ToArray())
                  Assert.Equal("Page 2 of 2", doc.pageL.Text)
                  Click(doc.pageBackB)
                  Assert.Equal("Page 1 of 2", doc.pageL.Text)
@@ -114,6 +114,13 @@ Public Class NotesTests
                  Click(doc.pageNextB)
                  Assert.Equal(2, doc.CurrentPage)
                  Assert.True(DrawHandler.NoteGraphics(132).Enabled)
+                 Click(doc.pageBackB)
+                 Reply(DialogResult.Yes)
+                 DrawHandler.NoteGraphics(0).DeleteNoteToolStripMenuItem.PerformClick()
+                 Assert.False(DrawHandler.NoteGraphics(132).Enabled)
+                 PickValue(60)
+                 DrawHandler.NoteGraphics(0).NoteAfterToolStripMenuItem.PerformClick()
+                 Assert.False(DrawHandler.NoteGraphics(133).Enabled)
              End Sub)
     End Sub
 End Class
