@@ -130,13 +130,13 @@ Module FileHandler
 	End Function
 
 	Public Function WriteGuitarToString() As String
-		Dim Ghosts(5) As String
+		Dim StringLines(5) As String
 		For Each Nt In MusicHandler.Notes
 			For I = 0 To 5
 				If I = 5 - (MusicHandler.GetGuitarTabDetail(Nt.Value, Nt.Alteration)(0) - 1) Then
-					Ghosts(I) = Ghosts(I) & "-" & MusicHandler.GetGuitarTabDetail(Nt.Value, Nt.Alteration)(1) & "-"
+					StringLines(I) = StringLines(I) & "-" & MusicHandler.GetGuitarTabDetail(Nt.Value, Nt.Alteration)(1) & "-"
 				Else
-					Ghosts(I) = Ghosts(I) & "---"
+					StringLines(I) = StringLines(I) & "---"
 				End If
 			Next
 		Next
@@ -145,7 +145,7 @@ Module FileHandler
 		Stext = Stext & vbCrLf & "created " & ScoreProperties("created")
 		Stext = Stext & vbCrLf & "Guitar tabs"
 		Stext = Stext & vbCrLf & "******" & vbCrLf & "♪ = " & ScoreProperties("speed")
-		Stext = Stext & vbCrLf & Ghosts(0) & vbCrLf & Ghosts(1) & vbCrLf & Ghosts(2) & vbCrLf & Ghosts(3) & vbCrLf & Ghosts(4) & vbCrLf & Ghosts(5)
+		Stext = Stext & vbCrLf & StringLines(0) & vbCrLf & StringLines(1) & vbCrLf & StringLines(2) & vbCrLf & StringLines(3) & vbCrLf & StringLines(4) & vbCrLf & StringLines(5)
 		Return Stext
 	End Function
 	Public Function WriteHarmonicaToString() As String
