@@ -3,13 +3,10 @@ Module DrawHandler
 	Public NoteGraphics As New List(Of NoteGraphic)
 
 	Public Sub AddNoteGraphic(NoteNumber As Integer)
-		Dim MyNote12 As Integer = MusicHandler.Notes.Item(NoteNumber).Value
-		Dim MyNoteLength As NoteEntry.NoteLengths = MusicHandler.Notes.Item(NoteNumber).Length
-		Dim MyNoteAltered As NoteEntry.NoteAlterations = MusicHandler.Notes.Item(NoteNumber).Alteration
+		Dim MyNoteValue As Integer = MusicHandler.Notes.Item(NoteNumber).Value
 		Dim MyNote As NoteGraphic
-		Dim MyControl As New List(Of Control)
 		MyNote = New NoteGraphic(DocWindow.Canv)
-		MyNote.Location = New Point(45 + (NoteNumber * 20) Mod 660, ((Int(NoteNumber / 33) * 200) + 30 - (MyNote12 * 4)) Mod (2 * 400))
+		MyNote.Location = New Point(45 + (NoteNumber * 20) Mod 660, ((Int(NoteNumber / 33) * 200) + 30 - (MyNoteValue * 4)) Mod (2 * 400))
 		MyNote.Size = New Size(10, 30)
 		MyNote.NoteIndex = NoteNumber
 		NoteGraphics.Add(MyNote)
