@@ -209,7 +209,7 @@ Module MusicHandler
   Public Function ParseHarmonicaValue(ByVal Val As String) As NoteEntry
     Dim tVal As String = Val.ToLower.Trim
     Dim valNumb As String = ""
-    Dim blow As Boolean = False
+    Dim draw As Boolean = False
     Dim bend As Boolean = False
     Dim noteV As Integer = 0
     Dim noteA As NoteEntry.NoteAlterations = NoteEntry.NoteAlterations.Natural
@@ -225,9 +225,9 @@ Module MusicHandler
         End If
       Next
       If tVal.Contains("'") Then bend = True
-      ' b, + or plain numbers leave blow False, while d or - set it True. The mapping below
+      ' b, + and plain numbers are blow notes, while d and - mark a draw. The mapping below
       ' depends on this flag.
-      blow = False
+      draw = False
     ElseIf (tVal.Contains("d") Or tVal.Contains("-")) And (tVal.Length = 2 Or tVal.Length = 3) Then
       For Each chr As String In tVal
         If IsNumeric(chr) Then
@@ -235,7 +235,7 @@ Module MusicHandler
         End If
       Next
       If tVal.Contains("'") Then bend = True
-      blow = True
+      draw = True
     Else
       ' Nothing for a Structure is a default NoteEntry whose Value is Nothing.
       Return Nothing
@@ -246,7 +246,7 @@ Module MusicHandler
 
     ' "d4" gives 2 and "-4'" gives 2 flat. The ' is read as a flat only for holes 4 and 6 here and
     ' holes 8 and 9 below.
-    If blow Then
+    If draw Then
       If valNumb = 4 Then
         noteV = 2
         If bend Then noteA = NoteEntry.NoteAlterations.Flat
@@ -282,9 +282,7 @@ Module MusicHandler
 
     ' Parsed notes are always crotchets. The constructor then folds the flat, as it does for 8
     ' flat.
-    Dim returnV As New NoteEntry(noteV, NoteEntry.NoteLengths.Crotchet, noteA)
-
-    Return returnV
+    Return New NoteEntry(noteV, NoteEntry.NoteLengths.Crotchet, noteA)
 
 
   End Function
