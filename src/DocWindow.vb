@@ -437,7 +437,7 @@ Public Class DocWindow
     End Sub
 
     Private Sub playTimer_Tick(sender As Object, e As EventArgs) Handles playTimer.Tick
-        ' The reset at 404 is followed by the increment at 413 in the same tick, so this branch
+        ' The reset below is followed by the increment at the end of the same tick, so this branch
         ' runs only while playback has not yet moved past its start.
         If CurrentBeat = 0 Then
             If CurrentNote >= MusicHandler.Notes.Count Then
@@ -460,7 +460,7 @@ Public Class DocWindow
                 Inst.PlayNote(MusicHandler.NoteToMidiValue(MusicHandler.Notes(CurrentNote).Value) + MusicHandler.Notes(CurrentNote).Alteration, 64)
             End If
         End If
-        ' This also runs after the reset at 404, so the tick that starts a note counts as its
+        ' This also runs after the reset above, so the tick that starts a note counts as its
         ' first quarter. A note of 1 beat therefore sounds for 4 ticks.
         CurrentBeat += 0.25
     End Sub
