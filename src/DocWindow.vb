@@ -7,7 +7,7 @@ Public Class DocWindow
     Public SettingValues As Boolean = False
     Public AddingNotes As Boolean = False
     Public DeletingNotes As Boolean = False
-    Public insts() As String = Instrument.OutDeviceNames()
+    Public DeviceNames() As String = Instrument.OutDeviceNames()
     Public WithEvents Inst As New Instrument
     Public CurrentBeat As Double = 0
     Public CurrentNote As Integer = 0
@@ -54,11 +54,11 @@ Public Class DocWindow
         End If
         MakeBlankScore() 'This sets all the initial info and everything.
         Dim i As Integer
-        For i = 0 To insts.Length - 1
-            cmbDevices.Items.Add(insts(i))
+        For i = 0 To DeviceNames.Length - 1
+            cmbDevices.Items.Add(DeviceNames(i))
         Next
-        If insts.Length > 0 Then
-            cmbDevices.Text = insts(0)
+        If DeviceNames.Length > 0 Then
+            cmbDevices.Text = DeviceNames(0)
         End If
         ' The General MIDI instrument names are indexed 0 to 127.
         For i = 0 To 127

@@ -2,11 +2,11 @@ Option Explicit On
 
 Module MidiHandler
   Public Sub PlayScore(StartingNote As Integer)
-    ' The device is opened only if it is not already open, with the first entry of insts as the
-    ' output.
+    ' The device is opened only if it is not already open, with the first entry of DeviceNames as
+    ' the output.
     With DocWindow.Inst
       If Not .Engaged Then
-        .OutputDeviceName = DocWindow.insts(0)
+        .OutputDeviceName = DocWindow.DeviceNames(0)
         .OutputChannel = 0
         .Open()
         .PatchNumber = 0
