@@ -472,7 +472,7 @@ Public Class DocWindow
         End If
     End Sub
 
-    Private Sub timeSig24_CheckedChanged(sender As Object, e As EventArgs) Handles timeSig24.CheckedChanged, timeSig34.CheckedChanged, timeSig44.CheckedChanged, timeSig68.CheckedChanged, timeSig00.CheckedChanged
+    Private Sub TimeSigRadioButtons_CheckedChanged(sender As Object, e As EventArgs) Handles timeSig24.CheckedChanged, timeSig34.CheckedChanged, timeSig44.CheckedChanged, timeSig68.CheckedChanged, timeSig00.CheckedChanged
         If Not SettingValues Then
             If timeSig00.Checked Then
                 FileHandler.ScoreProperties("timesig") = "00"
