@@ -49,7 +49,7 @@ Public Class NoteGraphic
     ''' </summary>
     Property Enabled() As Boolean
         Get
-            Return Me._Enabled
+            Return Me._enabled
         End Get
         Set(ByVal value As Boolean)
             ' Only act when the value changes
@@ -303,88 +303,88 @@ Public Class NoteGraphic
             Dim rect As Rectangle
             rect = Parent.DisplayRectangle
 
-            ' Find the real bounds of this graphics path in the Parent ccordinate system
+            ' Find the real bounds of this graphics path in the Parent coordinate system
             Dim realbounds As Rectangle = Bounds
             realbounds.Offset(rect.Left, rect.Top)
 
             ' The top 22 pixels of the bounds are kept for stem and tails, and the head fills the
             ' rest. A height of 22 or less leaves no head. Half and whole notes get a hollow head.
             If _noteLength = NoteEntry.NoteLengths.Half Or _noteLength = NoteEntry.NoteLengths.Whole Then
-                Using b As New SolidBrush(Color.White)
-                    e.Graphics.FillEllipse(b, realbounds.Left, realbounds.Top + 22, realbounds.Width, realbounds.Height - 22)
+                Using whiteBrush As New SolidBrush(Color.White)
+                    e.Graphics.FillEllipse(whiteBrush, realbounds.Left, realbounds.Top + 22, realbounds.Width, realbounds.Height - 22)
                 End Using
 
             Else
-                Using k As New SolidBrush(Color.Black)
-                    e.Graphics.FillEllipse(k, realbounds.Left, realbounds.Top + 22, realbounds.Width, realbounds.Height - 22)
+                Using blackBrush As New SolidBrush(Color.Black)
+                    e.Graphics.FillEllipse(blackBrush, realbounds.Left, realbounds.Top + 22, realbounds.Width, realbounds.Height - 22)
                 End Using
 
             End If
 
-            Using pen2 As New Pen(Brushes.Black)
-                e.Graphics.DrawEllipse(pen2, realbounds.Left, realbounds.Top + 22, realbounds.Width, realbounds.Height - 22)
+            Using outlinePen As New Pen(Brushes.Black)
+                e.Graphics.DrawEllipse(outlinePen, realbounds.Left, realbounds.Top + 22, realbounds.Width, realbounds.Height - 22)
             End Using
             If _noteLength <> NoteEntry.NoteLengths.Whole Then
-                Using pen3 As New Pen(Brushes.Black, 2)
+                Using stemPen As New Pen(Brushes.Black, 2)
                     ' Whole notes have no stem. Every other length gets a stem at Left + 9,
                     ' running from Top to 4 pixels above the bottom.
-                    e.Graphics.DrawLine(pen3, realbounds.Left + 9, realbounds.Top, realbounds.Left + 9, realbounds.Bottom - 4)
+                    e.Graphics.DrawLine(stemPen, realbounds.Left + 9, realbounds.Top, realbounds.Left + 9, realbounds.Bottom - 4)
                 End Using
             End If
 
             If _noteLength = NoteEntry.NoteLengths.Quaver Then
-                Using pen4 As New Pen(Brushes.Black, 2)
-                    e.Graphics.DrawLine(pen4, realbounds.Left + 9, realbounds.Top, realbounds.Left, realbounds.Top + 6)
+                Using tailPen As New Pen(Brushes.Black, 2)
+                    e.Graphics.DrawLine(tailPen, realbounds.Left + 9, realbounds.Top, realbounds.Left, realbounds.Top + 6)
                 End Using
             End If
 
             If _noteLength = NoteEntry.NoteLengths.Semiquaver Then
-                Using pen5 As New Pen(Brushes.Black, 2)
+                Using tailPen As New Pen(Brushes.Black, 2)
                     ' A semiquaver repeats the quaver tail 4 pixels lower, giving two tails.
-                    e.Graphics.DrawLine(pen5, realbounds.Left + 9, realbounds.Top, realbounds.Left, realbounds.Top + 6)
-                    e.Graphics.DrawLine(pen5, realbounds.Left + 9, realbounds.Top + 4, realbounds.Left, realbounds.Top + 10)
+                    e.Graphics.DrawLine(tailPen, realbounds.Left + 9, realbounds.Top, realbounds.Left, realbounds.Top + 6)
+                    e.Graphics.DrawLine(tailPen, realbounds.Left + 9, realbounds.Top + 4, realbounds.Left, realbounds.Top + 10)
                 End Using
             End If
 
             If _noteAlteration = NoteEntry.NoteAlterations.Sharp Then
-                Using pen6 As New Pen(Brushes.Black, 1)
+                Using accidentalPen As New Pen(Brushes.Black, 1)
 
                     ' The accidental is drawn at the left edge, starting 10 pixels below the top
                     ' of the bounds.
-                    Dim pt2 As New Point(realbounds.Left, realbounds.Top + 10)
-                    e.Graphics.DrawLine(pen6, pt2.X + 2, pt2.Y, pt2.X + 2, pt2.Y + 8)
-                    e.Graphics.DrawLine(pen6, pt2.X + 6, pt2.Y, pt2.X + 6, pt2.Y + 8)
-                    e.Graphics.DrawLine(pen6, pt2.X, pt2.Y + 2, pt2.X + 8, pt2.Y + 2)
-                    e.Graphics.DrawLine(pen6, pt2.X, pt2.Y + 6, pt2.X + 8, pt2.Y + 6)
+                    Dim accidentalPt As New Point(realbounds.Left, realbounds.Top + 10)
+                    e.Graphics.DrawLine(accidentalPen, accidentalPt.X + 2, accidentalPt.Y, accidentalPt.X + 2, accidentalPt.Y + 8)
+                    e.Graphics.DrawLine(accidentalPen, accidentalPt.X + 6, accidentalPt.Y, accidentalPt.X + 6, accidentalPt.Y + 8)
+                    e.Graphics.DrawLine(accidentalPen, accidentalPt.X, accidentalPt.Y + 2, accidentalPt.X + 8, accidentalPt.Y + 2)
+                    e.Graphics.DrawLine(accidentalPen, accidentalPt.X, accidentalPt.Y + 6, accidentalPt.X + 8, accidentalPt.Y + 6)
 
 
                 End Using
             End If
 
             If _noteAlteration = NoteEntry.NoteAlterations.Flat Then
-                Using pen7 As New Pen(Brushes.Black, 1)
+                Using accidentalPen As New Pen(Brushes.Black, 1)
 
-                    Dim pt2 As New Point(realbounds.Left, realbounds.Top + 10)
-                    e.Graphics.DrawLine(pen7, pt2.X + 2, pt2.Y, pt2.X + 2, pt2.Y + 10)
-                    e.Graphics.DrawLine(pen7, pt2.X + 2, pt2.Y + 4, pt2.X + 6, pt2.Y + 7)
-                    e.Graphics.DrawLine(pen7, pt2.X + 6, pt2.Y + 7, pt2.X + 2, pt2.Y + 10)
+                    Dim accidentalPt As New Point(realbounds.Left, realbounds.Top + 10)
+                    e.Graphics.DrawLine(accidentalPen, accidentalPt.X + 2, accidentalPt.Y, accidentalPt.X + 2, accidentalPt.Y + 10)
+                    e.Graphics.DrawLine(accidentalPen, accidentalPt.X + 2, accidentalPt.Y + 4, accidentalPt.X + 6, accidentalPt.Y + 7)
+                    e.Graphics.DrawLine(accidentalPen, accidentalPt.X + 6, accidentalPt.Y + 7, accidentalPt.X + 2, accidentalPt.Y + 10)
 
                 End Using
             End If
 
             'Draws the guitar tablature
-            Dim txtPt As New Point(45 + (NoteIndex * 20) Mod 660, (Int(NoteIndex / 33) * 200 + 124 - GetGuitarTabDetail(_noteValue, _noteAlteration)(0) * 10) Mod 800)
+            Dim guitarPt As New Point(45 + (NoteIndex * 20) Mod 660, (Int(NoteIndex / 33) * 200 + 124 - GetGuitarTabDetail(_noteValue, _noteAlteration)(0) * 10) Mod 800)
             ' Guitar text shares the note's column. Its row offset is 124 minus ten times the
             ' first item from GetGuitarTabDetail. For index 40 with that item at 2: X = 185, and Y
             ' = 200 + 124 - 20 = 304.
-            e.Graphics.DrawString(GetGuitarTabDetail(_noteValue, _noteAlteration)(1), Control.DefaultFont, Brushes.Black, txtPt)
+            e.Graphics.DrawString(GetGuitarTabDetail(_noteValue, _noteAlteration)(1), Control.DefaultFont, Brushes.Black, guitarPt)
 
             'Draws the harmonica tablature alongside the guitar tablature, each line contains 33 notes
-            Dim txtPt2 As New Point(45 + (NoteIndex * 20) Mod 660, (Int(NoteIndex / 33) * 200 + 150) Mod 800)
+            Dim harmonicaPt As New Point(45 + (NoteIndex * 20) Mod 660, (Int(NoteIndex / 33) * 200 + 150) Mod 800)
 
             ' Harmonica text sits at a fixed 150 below the top of its line, whatever the pitch.
             ' For index 40 it lands at Y = 350.
-            e.Graphics.DrawString(GetHarmonicaHole(_noteValue, _noteAlteration), Control.DefaultFont, Brushes.Black, txtPt2)
+            e.Graphics.DrawString(GetHarmonicaHole(_noteValue, _noteAlteration), Control.DefaultFont, Brushes.Black, harmonicaPt)
         End If
 
 
@@ -407,7 +407,7 @@ Public Class NoteGraphic
             Else
                 invalidrect = New Rectangle(Location, New Size(15, 180))
             End If
-            ' Find the real bounds of this graphics path in the Parent ccordinate system
+            ' Find the real bounds of this graphics path in the Parent coordinate system
             invalidrect.Offset(rect.Left, rect.Top)
             Parent.Invalidate(invalidrect)
         End If
