@@ -124,9 +124,9 @@ Module Harness
     ''' Answers the next open or save dialog with the given path.
     ''' </summary>
     Public Sub ChooseFile(path As String)
-        ' Mono's dialog opens on the folder it remembers, which can be gone or hold images that it makes
-        ' thumbnails of (closing it while it does can hang); it opens instead on the folder it starts in on
-        ' a new machine, which holds none.
+        ' Mono's dialog opens on the folder it remembers, which can be gone or hold images that it
+        ' makes thumbnails of (closing it while it does can hang); it opens instead on the folder it
+        ' starts in on a new machine, which holds none.
         GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig").GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", Environment.CurrentDirectory})
         Answer(Sub(f)
                    Dim all As New List(Of Control)
